@@ -119,6 +119,296 @@ Namespace DiggerAppInfo
     End Class
     
     <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "3.0.0.0"),  _
+     System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class GetClientIPRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="GetClientIP", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As SQLDigger.DiggerAppInfo.GetClientIPRequestBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal Body As SQLDigger.DiggerAppInfo.GetClientIPRequestBody)
+            MyBase.New
+            Me.Body = Body
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "3.0.0.0"),  _
+     System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class GetClientIPRequestBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "3.0.0.0"),  _
+     System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class GetClientIPResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="GetClientIPResponse", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As SQLDigger.DiggerAppInfo.GetClientIPResponseBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal Body As SQLDigger.DiggerAppInfo.GetClientIPResponseBody)
+            MyBase.New
+            Me.Body = Body
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "3.0.0.0"),  _
+     System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class GetClientIPResponseBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public GetClientIPResult As String
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal GetClientIPResult As String)
+            MyBase.New
+            Me.GetClientIPResult = GetClientIPResult
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "3.0.0.0"),  _
+     System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class GetDownloadURLRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="GetDownloadURL", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As SQLDigger.DiggerAppInfo.GetDownloadURLRequestBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal Body As SQLDigger.DiggerAppInfo.GetDownloadURLRequestBody)
+            MyBase.New
+            Me.Body = Body
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "3.0.0.0"),  _
+     System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class GetDownloadURLRequestBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "3.0.0.0"),  _
+     System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class GetDownloadURLResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="GetDownloadURLResponse", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As SQLDigger.DiggerAppInfo.GetDownloadURLResponseBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal Body As SQLDigger.DiggerAppInfo.GetDownloadURLResponseBody)
+            MyBase.New
+            Me.Body = Body
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "3.0.0.0"),  _
+     System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class GetDownloadURLResponseBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public GetDownloadURLResult As String
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal GetDownloadURLResult As String)
+            MyBase.New
+            Me.GetDownloadURLResult = GetDownloadURLResult
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "3.0.0.0"),  _
+     System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class GetURLDownloadRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="GetURLDownload", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As SQLDigger.DiggerAppInfo.GetURLDownloadRequestBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal Body As SQLDigger.DiggerAppInfo.GetURLDownloadRequestBody)
+            MyBase.New
+            Me.Body = Body
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "3.0.0.0"),  _
+     System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class GetURLDownloadRequestBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public AppName As String
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal AppName As String)
+            MyBase.New
+            Me.AppName = AppName
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "3.0.0.0"),  _
+     System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class GetURLDownloadResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="GetURLDownloadResponse", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As SQLDigger.DiggerAppInfo.GetURLDownloadResponseBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal Body As SQLDigger.DiggerAppInfo.GetURLDownloadResponseBody)
+            MyBase.New
+            Me.Body = Body
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "3.0.0.0"),  _
+     System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class GetURLDownloadResponseBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public GetURLDownloadResult As String
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal GetURLDownloadResult As String)
+            MyBase.New
+            Me.GetURLDownloadResult = GetURLDownloadResult
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "3.0.0.0"),  _
+     System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class GetURLBuyLicenseRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="GetURLBuyLicense", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As SQLDigger.DiggerAppInfo.GetURLBuyLicenseRequestBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal Body As SQLDigger.DiggerAppInfo.GetURLBuyLicenseRequestBody)
+            MyBase.New
+            Me.Body = Body
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "3.0.0.0"),  _
+     System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class GetURLBuyLicenseRequestBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public AppName As String
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal AppName As String)
+            MyBase.New
+            Me.AppName = AppName
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "3.0.0.0"),  _
+     System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class GetURLBuyLicenseResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="GetURLBuyLicenseResponse", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As SQLDigger.DiggerAppInfo.GetURLBuyLicenseResponseBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal Body As SQLDigger.DiggerAppInfo.GetURLBuyLicenseResponseBody)
+            MyBase.New
+            Me.Body = Body
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "3.0.0.0"),  _
+     System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://tempuri.org/")>  _
+    Public Class GetURLBuyLicenseResponseBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public GetURLBuyLicenseResult As String
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal GetURLBuyLicenseResult As String)
+            MyBase.New
+            Me.GetURLBuyLicenseResult = GetURLBuyLicenseResult
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "3.0.0.0"),  _
+     System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class SQLDigger_ClIsPervVersionRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="SQLDigger_ClIsPervVersion", [Namespace]:="http://tempuri.org/", Order:=0)>  _
+        Public Body As SQLDigger.DiggerAppInfo.SQLDigger_ClIsPervVersionRequestBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal Body As SQLDigger.DiggerAppInfo.SQLDigger_ClIsPervVersionRequestBody)
+            MyBase.New
+            Me.Body = Body
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "3.0.0.0")>  _
     Public Class ServiceSoapClient
         Inherits System.ServiceModel.ClientBase(Of SQLDigger.DiggerAppInfo.ServiceSoap)
