@@ -98,7 +98,8 @@ Public Class clSQLDigTabLst
 
     Public Sub TabPagesRemoveAll(ByVal oMainTab As TabControl)
         Dim oTabPage As TabPage
-        For Each oTabPage In oMainTab.TabPages
+        ' A copy, since disposing a page takes it out of the collection being walked.
+        For Each oTabPage In oMainTab.TabPages.Cast(Of TabPage).ToList()
             oTabPage.Dispose()
         Next
     End Sub
