@@ -26,7 +26,7 @@ Public Class StartTests
                                                    main = Application.OpenForms.OfType(Of fMain).FirstOrDefault()
                                                    If Not shown Then Return
                                                    closer.Stop()
-                                                   hidden.AddRange(From c In AllControls(main) Where Not (c.Visible AndAlso c.Width > 0 AndAlso c.Height > 0) Order By c.Name Select c.Name)
+                                                   hidden.AddRange(From c In AllControls(main) Where c.Name <> "" AndAlso Not (c.Visible AndAlso c.Width > 0 AndAlso c.Height > 0) Order By c.Name Select c.Name)
                                                    unlabelled.AddRange(From c In AllControls(main) Where (TypeOf c Is ButtonBase OrElse TypeOf c Is Label OrElse TypeOf c Is GroupBox) AndAlso c.Name <> "" AndAlso c.Text = "" Select c.Name)
                                                    statusTexts = main.StatusMain.Panels.Cast(Of StatusBarPanel).Select(Function(p) p.Text).ToArray()
                                                    menuTexts = main.MenuItem1.MenuItems.Cast(Of MenuItem).Select(Function(m) m.Text).ToArray()
@@ -63,6 +63,8 @@ Public Class StartTests
                    Using dialogs As New Dialogs(Function(f)
                                                     Dim lic = TryCast(f, fLicense)
                                                     If lic Is Nothing Then Return DialogResult.Yes
+                                                    If buyLink IsNot Nothing Then Return Nothing
+                                                    buyLink = ""
                                                     lic.BeginInvoke(New MethodInvoker(Sub()
                                                                                           buyLink = CStr(lic.lblbuyLicense.Links(0).LinkData)
                                                                                           ' Clear licence data, as the licensed box offers it.

@@ -17,33 +17,53 @@ Module UI
         End Get
     End Property
 
+    Private ReadOnly Work As New Concurrent.BlockingCollection(Of Action)
+
     ''' <summary>
-    ''' Runs the body on a new STA thread with default settings (the internet warning already
+    ''' The one UI thread of the test run, as the program has one: Mono hands background
+    ''' results to the thread that first used Windows Forms.
+    ''' </summary>
+    Private ReadOnly UiThread As Thread = StartUiThread()
+
+    Private Function StartUiThread() As Thread
+        Dim t As New Thread(Sub()
+                                Application.EnableVisualStyles()
+                                For Each item As Action In Work.GetConsumingEnumerable()
+                                    item()
+                                Next
+                            End Sub) With {.IsBackground = True}
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        Return t
+    End Function
+
+    ''' <summary>
+    ''' Runs the body on the UI thread with default settings (the internet warning already
     ''' answered with "do not check") and the program's shared state cleared.
     ''' </summary>
     Sub Run(ByVal body As Action)
         Dim failure As Exception = Nothing
-        Dim thread As New Thread(Sub()
-                                     Try
-                                         Application.EnableVisualStyles()
-                                         For Each p As SettingsProperty In Settings.Properties
-                                             Settings(p.Name) = TypeDescriptor.GetConverter(p.PropertyType).ConvertFromInvariantString(CStr(p.DefaultValue))
-                                         Next
-                                         Settings.wwwConnectWarningDontShow = True
-                                         SQLDigger.GenProcs._IsProVersion = False
-                                         SQLDigger.GenProcs.StopDigging = False
-                                         body()
-                                     Catch ex As Exception
-                                         failure = ex
-                                     Finally
-                                         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                             f.Dispose()
-                                         Next
-                                     End Try
-                                 End Sub)
-        thread.SetApartmentState(ApartmentState.STA)
-        thread.Start()
-        thread.Join()
+        Using done As New ManualResetEventSlim
+            Work.Add(Sub()
+                         Try
+                             For Each p As SettingsProperty In Settings.Properties
+                                 Settings(p.Name) = TypeDescriptor.GetConverter(p.PropertyType).ConvertFromInvariantString(CStr(p.DefaultValue))
+                             Next
+                             Settings.wwwConnectWarningDontShow = True
+                             SQLDigger.GenProcs._IsProVersion = False
+                             SQLDigger.GenProcs.StopDigging = False
+                             body()
+                         Catch ex As Exception
+                             failure = ex
+                         Finally
+                             For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                 f.Dispose()
+                             Next
+                             done.Set()
+                         End Try
+                     End Sub)
+            done.Wait()
+        End Using
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
@@ -91,14 +111,15 @@ End Module
 
 ''' <summary>
 ''' While it lives, each modal window that opens on this thread is noted (type name and text) and
-''' handed to the answer, whose result closes it; Nothing leaves it to the answer to close it.
+''' handed to the answer at each tick until it gives the result that closes it.
 ''' </summary>
 Class Dialogs
     Implements IDisposable
 
     Public ReadOnly Seen As New List(Of String)
     Private ReadOnly _Answer As Func(Of Form, DialogResult?)
-    Private ReadOnly _Handled As New HashSet(Of Form)
+    Private ReadOnly _Seen As New HashSet(Of Form)
+    Private ReadOnly _Answered As New HashSet(Of Form)
     Private WithEvents _Timer As New Windows.Forms.Timer With {.Interval = 50}
 
     Sub New(ByVal answer As Func(Of Form, DialogResult?))
@@ -108,15 +129,25 @@ Class Dialogs
 
     Private Sub OnTick(ByVal sender As Object, ByVal e As EventArgs) Handles _Timer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If f.Modal AndAlso f.Visible AndAlso _Handled.Add(f) Then
-                Seen.Add(f.GetType().Name & ": " & MessageText(f))
+            If f.Modal AndAlso f.Visible AndAlso Not _Answered.Contains(f) Then
+                If _Seen.Add(f) Then Seen.Add(f.GetType().Name & ": " & MessageText(f))
                 Dim result As DialogResult? = _Answer(f)
-                If result.HasValue Then f.DialogResult = result.Value
+                If result.HasValue Then
+                    _Answered.Add(f)
+                    f.DialogResult = result.Value
+                End If
             End If
         Next
     End Sub
 
+    ''' <summary>
+    ''' Also disposes the windows it saw: Mono would otherwise dispose them later on its finalizer
+    ''' thread, where their owner's layout fails.
+    ''' </summary>
     Sub Dispose() Implements IDisposable.Dispose
         _Timer.Dispose()
+        For Each f As Form In _Seen
+            f.Dispose()
+        Next
     End Sub
 End Class

@@ -51,6 +51,8 @@ Public Class VersionServer
         End Try
         Dim body As Byte() = Encoding.UTF8.GetBytes(New XElement(Soap + "Envelope", New XAttribute(XNamespace.Xmlns + "soap", Soap), New XElement(Soap + "Body", reply)).ToString(SaveOptions.DisableFormatting))
         context.Response.StatusCode = status
+        ' Each answer closes its connection, so that no client waits on one that a stopped server left.
+        context.Response.KeepAlive = False
         context.Response.ContentType = "text/xml; charset=utf-8"
         context.Response.ContentLength64 = body.Length
         context.Response.OutputStream.Write(body, 0, body.Length)
