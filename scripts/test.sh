@@ -2,6 +2,8 @@
 # Installs and starts what the tests need, loads the SQL fixture, builds and runs the tests.
 source "$(dirname "$0")/setup.sh"
 mysql < tests/fixture.sql
+# The tests start the version service stand-in themselves, on the port the program's endpoint names.
+pkill -f VersionService.exe || true
 runner="$(dotnet nuget locals global-packages --list | sed 's/^global-packages: //')xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 # The program's settings of the test run are kept apart from the user's.
 home=$(mktemp -d)
