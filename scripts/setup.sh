@@ -6,7 +6,6 @@ need=""
 command -v mono >/dev/null || need="$need mono-complete"
 command -v Xvfb >/dev/null || need="$need xvfb"
 [ -x /usr/sbin/mariadbd ] || need="$need mariadb-server"
-command -v xdotool >/dev/null || need="$need xdotool"
 [ -x /usr/lib/cups/backend/cups-pdf ] || need="$need cups printer-driver-cups-pdf"
 if [ -n "$need" ]; then
   apt-get update -q && DEBIAN_FRONTEND=noninteractive apt-get install -y -q $need
