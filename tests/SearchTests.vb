@@ -238,6 +238,7 @@ Public Class SearchTests
                    main.Bounds = New Rectangle(30, 40, 900, 700)
                    main.SplitDB.SplitPosition = 260
                    main.SplitMain.SplitPosition = 150
+                   main.SQLText.Font = New Font(main.SQLText.Font.FontFamily, 12)
                    main.Close()
                    Settings.Reload()
 
@@ -247,6 +248,7 @@ Public Class SearchTests
                    Assert.Equal({"digger_shop"}, main.TreeDBNames.Nodes.Cast(Of TreeNode).Where(Function(n) n.Checked).Select(Function(n) n.Text))
                    Assert.Equal(New Rectangle(30, 40, 900, 700), main.Bounds)
                    Assert.Equal({260, 150}, {main.SplitDB.SplitPosition, main.SplitMain.SplitPosition})
+                   Assert.Equal(12, main.SQLText.Font.Size)
 
                    ' Without "save password" the password is not kept.
                    main.ChkSavePW.Checked = False
