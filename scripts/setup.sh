@@ -1,5 +1,5 @@
 # Sourced by test.sh and start.sh: installs what is missing from Debian's packages, starts MariaDB,
-# CUPS with a PDF printer and an X display, and builds the program, the stand-ins and the tests.
+# CUPS with a PDF printer and an X display if none is set, and builds the program, the stand-ins and the tests.
 set -euo pipefail
 cd "$(dirname "${BASH_SOURCE[0]}")/.."
 need=""
@@ -18,9 +18,17 @@ for _ in $(seq 50); do lpstat -r 2>/dev/null | grep -q "is running" && break; sl
 if ! lpstat -p PDF >/dev/null 2>&1; then
   lpadmin -p PDF -v cups-pdf:/ -E -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd 2>/dev/null && lpadmin -d PDF
 fi
-export DISPLAY="${DISPLAY:-:99}"
-if [ ! -e "/tmp/.X11-unix/X${DISPLAY#:}" ]; then
-  (Xvfb "$DISPLAY" -screen 0 1280x1024x24 >/dev/null 2>&1 &)
-  for _ in $(seq 50); do [ -e "/tmp/.X11-unix/X${DISPLAY#:}" ] && break; sleep 0.1; done
+# Without a display the program gets Xvfb's :99. A lock or socket left by an X server that is gone
+# is cleared first, so that the socket shows that Xvfb listens.
+if [ -z "${DISPLAY:-}" ]; then
+  export DISPLAY=:99
+  read -r xpid 2>/dev/null </tmp/.X99-lock || xpid=0
+  if ! grep -qs '^X' "/proc/${xpid:-0}/comm"; then
+    rm -f /tmp/.X99-lock /tmp/.X11-unix/X99
+    xlog=$(mktemp)
+    (Xvfb :99 -screen 0 1280x1024x24 >"$xlog" 2>&1 &)
+    for _ in $(seq 300); do [ -S /tmp/.X11-unix/X99 ] && break; sleep 0.1; done
+    [ -S /tmp/.X11-unix/X99 ] || { cat "$xlog" >&2; echo "Xvfb did not start on :99" >&2; exit 1; }
+  fi
 fi
 dotnet build tests/SQLDigger.Tests.vbproj -nologo -v q
