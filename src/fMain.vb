@@ -374,6 +374,7 @@ Public Class fMain
 
     Private Sub CitmPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CitmPreview.Click
         Try
+            Dim docController As PrintController = Me.PrintSQLTxt.PrintController
             With Me.PrintPreviewDialog
                 ' The preview opens over the main form with the same size and position.
                 .Size = Me.Size
@@ -381,6 +382,9 @@ Public Class fMain
                 .Text = "SQL Digger"
                 .ShowDialog()
             End With
+            ' Mono's preview leaves its own controller on the document, where .NET puts the
+            ' document's own back; without this a print after a preview only previews again.
+            Me.PrintSQLTxt.PrintController = docController
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
@@ -435,7 +439,10 @@ Public Class fMain
 
     Private Sub MitmPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MitmPreview.Click
         Try
+            Dim docController As PrintController = Me.PrintSQLTxt.PrintController
             Me.PrintPreviewDialog.ShowDialog()
+            ' Mono leaves the preview's controller on the document (see CitmPreview_Click).
+            Me.PrintSQLTxt.PrintController = docController
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try

@@ -11,7 +11,8 @@ Public Class PrintTests
     Public Sub PrintingPagesTheTextOnceAndStartsAgainAtTheTop()
         UI.Run(Sub()
                    Dim main As fMain = OpenMain()
-                   Dim dialogs As New Dialogs(Function(f) DialogResult.OK)
+                   ' The print preview is closed once it has drawn the pages through its own controller.
+                   Dim dialogs As New Dialogs(Function(f) If(TypeOf main.PrintSQLTxt.PrintController Is PrintControllerWithStatusDialog, DialogResult.OK, New DialogResult?))
                    main.PrintSQLTxt.PrintController = New PreviewPrintController
                    main.MitmPrint.PerformClick()
                    Assert.Empty(CType(main.PrintSQLTxt.PrintController, PreviewPrintController).GetPreviewPageInfo())
@@ -36,8 +37,16 @@ Public Class PrintTests
                    printed.Clear()
                    main.CitmPrint.PerformClick()
                    Assert.Equal(firstRun, printed.ToArray())
-                   dialogs.Dispose()
                    Assert.Empty(dialogs.Seen)
+
+                   ' A print after the menu's preview reaches the document's own controller, not a preview.
+                   Dim printer As New PreviewPrintController
+                   main.PrintSQLTxt.PrintController = printer
+                   main.MitmPreview.PerformClick()
+                   Assert.Single(dialogs.Seen)
+                   main.MitmPrint.PerformClick()
+                   Assert.Equal(firstRun.Length, printer.GetPreviewPageInfo().Length)
+                   dialogs.Dispose()
                End Sub)
     End Sub
 

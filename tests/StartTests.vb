@@ -48,6 +48,44 @@ Public Class StartTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ProgramEndsWhenOnlyHiddenFormsAreLeft()
+        UI.Run(Sub()
+                   Dim ended As Boolean = True
+                   Dim shown, hiddenLeft As Boolean
+                   AddHandler SQLDigger.My.MyProject.Forms.fMain.Shown, Sub() shown = True
+                   Using New Dialogs(Function(f)
+                                         If Not TypeOf f Is PrintPreviewDialog Then Return DialogResult.Cancel
+                                         ' Its Close button, once it has drawn the pages.
+                                         If TypeOf CType(f, PrintPreviewDialog).Document.PrintController Is PrintControllerWithStatusDialog Then f.Close()
+                                         Return Nothing
+                                     End Function)
+                       ' Under Mono the print preview leaves a hidden form open.
+                       Dim closer As New Timer With {.Interval = 100}
+                       AddHandler closer.Tick, Sub()
+                                                   If Not shown Then Return
+                                                   closer.Stop()
+                                                   SQLDigger.My.MyProject.Forms.fMain.MitmPreview.PerformClick()
+                                                   SQLDigger.My.MyProject.Forms.fMain.MitmClose.PerformClick()
+                                                   hiddenLeft = Application.OpenForms.Count > 0 AndAlso Not Application.OpenForms.Cast(Of Form).Any(Function(f) f.Visible)
+                                               End Sub
+                       ' Ends a program that goes on running, so that the test fails instead of hanging.
+                       Dim watchdog As New Timer With {.Interval = 20000}
+                       AddHandler watchdog.Tick, Sub()
+                                                     watchdog.Stop()
+                                                     ended = False
+                                                     Application.ExitThread()
+                                                 End Sub
+                       closer.Start()
+                       watchdog.Start()
+                       SQLDigger.My.MyProject.Application.Run(New String() {})
+                       watchdog.Stop()
+                   End Using
+                   Assert.True(hiddenLeft)
+                   Assert.True(ended)
+               End Sub)
+    End Sub
+
     Private Shared Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
         Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function

@@ -17,7 +17,9 @@ Namespace My
         End Sub
 
         Private Sub ExitAfterLastForm(ByVal sender As Object, ByVal e As EventArgs)
-            If WinFormsApplication.OpenForms.Count = 0 Then
+            ' Only shown forms count: Mono keeps some hidden ones open, such as the print
+            ' preview's "PrintingDialog", which would keep the program running with no window.
+            If Not WinFormsApplication.OpenForms.Cast(Of Form)().Any(Function(f) f.Visible) Then
                 RemoveHandler WinFormsApplication.Idle, AddressOf ExitAfterLastForm
                 WinFormsApplication.ExitThread()
             End If
