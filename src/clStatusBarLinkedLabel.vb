@@ -36,8 +36,9 @@ Public Class clStatusBarLinkedLabel
     Private Sub Reposition(ByVal sender As Object, ByVal sbdevent As StatusBarDrawItemEventArgs)
         LinkLabel.Location = New Point(sbdevent.Bounds.X, sbdevent.Bounds.Y + 2)
         LinkLabel.Size = New Size(sbdevent.Bounds.Width, sbdevent.Bounds.Height)
-        ' Only the first draw clears the label; later draws keep what it shows.
-        If Not LinkLabel.Visible Then LinkLabel.Text = ""
+        ' Clears only the placeholder that the main form sets; text that a caller has set stays,
+        ' also when it was set before the first draw.
+        If LinkLabel.Text = "Linklabel" Then LinkLabel.Text = ""
         LinkLabel.Show()
     End Sub
 

@@ -11,7 +11,7 @@ Public Class fLanguage
         My.Settings.Save()
 
         Dim f As fMain = New fMain()
-        fMain.Show()
+        f.Show()
         Me.Close()
 
     End Sub

@@ -93,6 +93,15 @@ Public Class VersionTests
                                               main.MitmLicense.PerformClick()
                                           End Using
                                           Assert.Equal(Shop, buyLink)
+                                          ' A main window opened again, as after a language change: the answer comes
+                                          ' before the status bar is first drawn, and stays.
+                                          Dim again As New fMain
+                                          Using New Dialogs(Function(f) DialogResult.Cancel)
+                                              again.Show()
+                                              Threading.Thread.Sleep(1000)
+                                              PumpUntil(Function() again.StatusMain.LinkLabel.Visible AndAlso Not again.BGrndWCheckLicense.IsBusy)
+                                          End Using
+                                          Assert.Equal("A new version can be downloaded: " & Download, again.StatusMain.LinkLabel.Text)
                                       End Sub)
                    Settings.Reload()
                    Assert.True(Settings.wwwConnectAllow AndAlso Settings.wwwConnectWarningDontShow)
