@@ -9,16 +9,19 @@ Public Class clAppInfo
         ret = GenProcs.enumAppInfoVersion.ERROR_WHILE_REQUESTING
         ' The edition is sent as LITE unless the pro flag is set.
         TypeVersion = "LITE"
+        Dim objService As DiggerAppInfo.ServiceSoapClient = Nothing
         Try
             If GenProcs._IsProVersion Then TypeVersion = "PRO"
             Dim licence As String
-            Dim objService As New DiggerAppInfo.ServiceSoapClient
+            objService = New DiggerAppInfo.ServiceSoapClient
             licence = My.Settings.DigLicense.ToString
 
             ' The service's reply is taken directly as an enumAppInfoVersion value.
             ret = CType(objService.SQLDigger_ClIsPervVersion(TypeVersion, Application.ProductVersion.ToString, "3", licence, CheckOnly), GenProcs.enumAppInfoVersion)
+            objService.Close()
         Catch ex As Exception
             ret = GenProcs.enumAppInfoVersion.ERROR_WHILE_REQUESTING
+            If objService IsNot Nothing Then objService.Abort()
         End Try
         Return ret
 
@@ -32,7 +35,9 @@ Public Class clAppInfo
         Try
             ' Returns an empty string if the service call fails.
             sret = srvInfo.GetURLDownload("SQLDigger").ToString
+            srvInfo.Close()
         Catch ex As Exception
+            srvInfo.Abort()
 
         End Try
         Return sret
@@ -45,7 +50,9 @@ Public Class clAppInfo
         Try
             ' Returns an empty string if the service call fails.
             sret = srvInfo.GetURLBuyLicense("SQLDigger").ToString
+            srvInfo.Close()
         Catch ex As Exception
+            srvInfo.Abort()
 
         End Try
         Return sret

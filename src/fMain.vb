@@ -268,7 +268,7 @@ Public Class fMain
 
 
     Private Sub BtnChangeview_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnChangeview.MouseHover
-        ToolTipFRM.SetToolTip(BtnChangeview, LocRM.GetString("SelectAllBtnTooltip"))
+        ToolTipFRM.SetToolTip(BtnChangeview, LocRM.GetString("ChangeViewBtnTooltip"))
     End Sub
 
     Private Sub ChkHideEmptyLists_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChkHideEmptyLists.MouseHover
@@ -349,6 +349,8 @@ Public Class fMain
                 New SizeF(intPrintAreaWidth, intPrintAreaHeight), _
                 m_sf, intCharsFitted, intLinesFilled)
             e.Graphics.DrawString(Mid(SQLText.Text, intCurrentChar + 1), m_Font, Brushes.Black, m_RectangleF, m_sf)
+            m_Font.Dispose()
+            m_sf.Dispose()
             intCurrentChar = intCurrentChar + intCharsFitted
             ' More pages are requested until every character has been drawn once.
             If intCurrentChar < SQLText.Text.Length Then
