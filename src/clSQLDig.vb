@@ -999,7 +999,7 @@ Public Class clSQLDig
     '----------------------------------------------------------------------------------------------------
     Sub FormatDigText()
 
-        Dim FZC As Integer = 1
+        Dim cntPos As Integer = 1
         Dim nStr As String
         Dim nPos As Integer
 
@@ -1009,17 +1009,17 @@ Public Class clSQLDig
 
                 ' Uses the same "+" split as FindSQLWord, so every term that made an object match
                 ' is highlighted.
-                nPos = InStr(FZC, _DigText, "+", CompareMethod.Text)
+                nPos = InStr(cntPos, _DigText, "+", CompareMethod.Text)
 
                 If nPos > 0 Then
 
-                    nStr = Mid(_DigText, FZC, nPos - FZC)
+                    nStr = Mid(_DigText, cntPos, nPos - cntPos)
 
                     HightLightText(nStr)
 
                 Else
 
-                    nStr = Mid(_DigText, FZC)
+                    nStr = Mid(_DigText, cntPos)
 
                     HightLightText(nStr)
 
@@ -1028,7 +1028,7 @@ Public Class clSQLDig
 
                 End If
 
-                FZC = nPos + 1
+                cntPos = nPos + 1
             Loop Until nPos = 0
 
         Catch ex As Exception

@@ -11,7 +11,7 @@ Public Class clSQLDigSettings
     ''' DBTree must be set before SaveSettings or GetSelectedDBs run. The tree is only referenced,
     ''' never persisted.
     ''' </summary>
-    Private m_DBListView As TreeView
+    Private m_DBTree As TreeView
 
     'general
     Public Property SVR() As String
@@ -171,10 +171,10 @@ Public Class clSQLDigSettings
     'treeview, lstview
     Public Property DBTree() As TreeView
         Get
-            Return m_DBListView
+            Return m_DBTree
         End Get
         Set(ByVal value As TreeView)
-            m_DBListView = value
+            m_DBTree = value
         End Set
     End Property
 
@@ -229,7 +229,7 @@ Public Class clSQLDigSettings
         Dim sDBList As String = ""
         ' Only top-level nodes are read. Checked names are joined with ";", e.g. A and B checked
         ' gives "A;B" once the trailing separator is trimmed below.
-        For Each node As TreeNode In m_DBListView.Nodes
+        For Each node As TreeNode In m_DBTree.Nodes
             If node.Checked = True Then
                 sDBList = sDBList & node.Text.ToString & ";"
             End If
@@ -260,10 +260,10 @@ Public Class clSQLDigSettings
                     intComa = InStr(i, sDBList, ";", CompareMethod.Text)
                     If intComa > 0 Then
                         sDB = Mid(sDBList, i, intComa - i)
-                        SetTreeCheck(m_DBListView, sDB)
+                        SetTreeCheck(m_DBTree, sDB)
                     Else
                         sDB = Mid(sDBList, i)
-                        SetTreeCheck(m_DBListView, sDB)
+                        SetTreeCheck(m_DBTree, sDB)
                         Exit Sub
                     End If
                     i = intComa + 1

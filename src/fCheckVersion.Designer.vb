@@ -19,7 +19,7 @@ Partial Class fCheckVersion
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
-    Friend WithEvents BGrndWCheckLicense As System.ComponentModel.BackgroundWorker
+    Friend WithEvents BGrndWCheckVersion As System.ComponentModel.BackgroundWorker
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(fCheckVersion))
@@ -28,7 +28,7 @@ Partial Class fCheckVersion
         Me.lblCheckVersionTtl = New System.Windows.Forms.Label()
         Me.lblCheckVersion = New System.Windows.Forms.LinkLabel()
         Me.BtnClose = New System.Windows.Forms.Button()
-        Me.BGrndWCheckLicense = New System.ComponentModel.BackgroundWorker()
+        Me.BGrndWCheckVersion = New System.ComponentModel.BackgroundWorker()
         Me.chkAllow = New System.Windows.Forms.CheckBox()
         Me.chkShowWarning = New System.Windows.Forms.CheckBox()
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -69,7 +69,7 @@ Partial Class fCheckVersion
         resources.ApplyResources(Me.BtnClose, "BtnClose")
         Me.BtnClose.Name = "BtnClose"
         '
-        'BGrndWCheckLicense
+        'BGrndWCheckVersion
         '
         '
         'chkAllow

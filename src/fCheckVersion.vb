@@ -30,7 +30,7 @@ Public Class fCheckVersion
         'First time launch so start the check
         CheckVersion()
     End Sub
-    Private Sub BGrndWCheckLicense_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BGrndWCheckLicense.DoWork
+    Private Sub BGrndWCheckVersion_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BGrndWCheckVersion.DoWork
         Dim oVersionCheckResult As New structureVersionChecker
         'Load the setting of the current culture to configure the Messagebox correctly
         Dim CurrentCultureLocale As String = My.Settings.CurrentCultureLocale
@@ -55,11 +55,11 @@ Public Class fCheckVersion
                 oVersionCheckResult.Linktext = LocRM.GetString("VersionCheckNoInternet")
         End Select
         'Check if the new version must be downloaded 
-        BGrndWCheckLicense.ReportProgress(0, oVersionCheckResult)
+        BGrndWCheckVersion.ReportProgress(0, oVersionCheckResult)
     End Sub
 
 
-    Private Sub BGrndWCheckLicense_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BGrndWCheckLicense.ProgressChanged
+    Private Sub BGrndWCheckVersion_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BGrndWCheckVersion.ProgressChanged
         Dim Result As structureVersionChecker = CType(e.UserState, structureVersionChecker)
         With Me.lblCheckVersion
             Select Case Result.IsOldVersion
@@ -102,7 +102,7 @@ Public Class fCheckVersion
             'Do only the check when its allowed in my settings
             If My.Settings.wwwConnectAllow Then
                 'Check if the new version must be downloaded
-                With BGrndWCheckLicense
+                With BGrndWCheckVersion
                     .WorkerReportsProgress = True
                     .WorkerSupportsCancellation = False
                     ' RunWorkerAsync throws if the worker is already busy.
@@ -119,7 +119,7 @@ Public Class fCheckVersion
         'Do only the check when its allowed in my settings
         If My.Settings.wwwConnectAllow Then
             'Check if the new version must be downloaded
-            With BGrndWCheckLicense
+            With BGrndWCheckVersion
                 .WorkerReportsProgress = True
                 .WorkerSupportsCancellation = False
                 .RunWorkerAsync()

@@ -81,7 +81,7 @@
     Friend WithEvents lblFreeJobs As System.Windows.Forms.Label
     Friend WithEvents MitmLicense As System.Windows.Forms.MenuItem
     Friend WithEvents MitmCheckVersion As System.Windows.Forms.MenuItem
-    Friend WithEvents BGrndWCheckLicense As System.ComponentModel.BackgroundWorker
+    Friend WithEvents BGrndWCheckVersion As System.ComponentModel.BackgroundWorker
     Friend WithEvents BGrndWCheckURL As System.ComponentModel.BackgroundWorker
     Friend WithEvents MitmLanguage As System.Windows.Forms.MenuItem
     Friend WithEvents LineNr As System.Windows.Forms.StatusBarPanel
@@ -161,7 +161,7 @@
         Me.MitmLanguage = New System.Windows.Forms.MenuItem
         Me.MitmClose = New System.Windows.Forms.MenuItem
         Me.ToolTipVersion = New System.Windows.Forms.ToolTip(Me.components)
-        Me.BGrndWCheckLicense = New System.ComponentModel.BackgroundWorker
+        Me.BGrndWCheckVersion = New System.ComponentModel.BackgroundWorker
         Me.BGrndWCheckURL = New System.ComponentModel.BackgroundWorker
         Me.StatusMain = New SQLDigger.clStatusBarLinkedLabel
         Me.CurrentVersion = New System.Windows.Forms.StatusBarPanel
@@ -586,7 +586,7 @@
         Me.MitmClose.Index = 7
         resources.ApplyResources(Me.MitmClose, "MitmClose")
         '
-        'BGrndWCheckLicense
+        'BGrndWCheckVersion
         '
         '
         'BGrndWCheckURL

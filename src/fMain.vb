@@ -31,11 +31,11 @@ Public Class fMain
     Public Sub New()
         System.Windows.Forms.Application.EnableVisualStyles()
         System.Windows.Forms.Application.DoEvents()
-        Dim i As String = My.Settings.CurrentCultureLocale
-        If i = "" Then
-            i = "en"
+        Dim cultureLocale As String = My.Settings.CurrentCultureLocale
+        If cultureLocale = "" Then
+            cultureLocale = "en"
         End If
-        System.Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo(i)
+        System.Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo(cultureLocale)
         InitializeComponent()
     End Sub
 
@@ -614,19 +614,19 @@ Public Class fMain
         ' Clears the old version text before fCheckVersion opens.
         StatusMain.LinkLabel.Text = ""
         Application.DoEvents()
-        Dim oLicenseForm As New fCheckVersion
-        oLicenseForm.ShowDialog(Me)
+        Dim oCheckVersionForm As New fCheckVersion
+        oCheckVersionForm.ShowDialog(Me)
     End Sub
 
 
-    Private Sub BGrndWCheckLicense_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BGrndWCheckLicense.DoWork
+    Private Sub BGrndWCheckVersion_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BGrndWCheckVersion.DoWork
         ' The BackgroundWorker thread does not take the UI culture set in New, so it is set again
         ' here. Otherwise the LocRM strings built below would come out in the default language.
-        Dim i As String = My.Settings.CurrentCultureLocale
-        If i = "" Then
-            i = "en"
+        Dim cultureLocale As String = My.Settings.CurrentCultureLocale
+        If cultureLocale = "" Then
+            cultureLocale = "en"
         End If
-        System.Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo(i)
+        System.Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo(cultureLocale)
 
         Dim NewVersionLink As String
         Dim wwwResult As structureVersionChecker
@@ -649,11 +649,11 @@ Public Class fMain
         End Select
         ' The result goes back through ReportProgress because the status bar may only be touched
         ' in ProgressChanged, which runs on the UI thread.
-        Me.BGrndWCheckLicense.ReportProgress(0, wwwResult)
+        Me.BGrndWCheckVersion.ReportProgress(0, wwwResult)
 
     End Sub
 
-    Private Sub BGrndWCheckLicense_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BGrndWCheckLicense.ProgressChanged
+    Private Sub BGrndWCheckVersion_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BGrndWCheckVersion.ProgressChanged
         Dim results As structureVersionChecker
 
         results = CType(e.UserState, structureVersionChecker)
@@ -717,7 +717,7 @@ Public Class fMain
     Private Sub CheckVersion()
         If My.Settings.wwwConnectWarningDontShow = True Then
             If My.Settings.wwwConnectAllow = True Then
-                With BGrndWCheckLicense
+                With BGrndWCheckVersion
                     .WorkerReportsProgress = True
                     .WorkerSupportsCancellation = False
                     .RunWorkerAsync()
@@ -738,7 +738,7 @@ Public Class fMain
     ''' </summary>
     Private Sub oWWWWarning_SettingsSaved() Handles oWWWWarning.SettingsSaved
         If My.Settings.wwwConnectAllow = True Then
-            With BGrndWCheckLicense
+            With BGrndWCheckVersion
                 .WorkerReportsProgress = True
                 .WorkerSupportsCancellation = False
                 .RunWorkerAsync()

@@ -99,7 +99,7 @@ Public Class VersionTests
                                           Using New Dialogs(Function(f) DialogResult.Cancel)
                                               again.Show()
                                               Threading.Thread.Sleep(1000)
-                                              PumpUntil(Function() again.StatusMain.LinkLabel.Visible AndAlso Not again.BGrndWCheckLicense.IsBusy)
+                                              PumpUntil(Function() again.StatusMain.LinkLabel.Visible AndAlso Not again.BGrndWCheckVersion.IsBusy)
                                           End Using
                                           Assert.Equal("A new version can be downloaded: " & Download, again.StatusMain.LinkLabel.Text)
                                       End Sub)
@@ -118,7 +118,7 @@ Public Class VersionTests
                    PumpUntil(Function() declined.StatusMain.LinkLabel.Visible)
                    Settings.Reload()
                    Assert.False(Settings.wwwConnectAllow)
-                   Assert.False(declined.BGrndWCheckLicense.IsBusy)
+                   Assert.False(declined.BGrndWCheckVersion.IsBusy)
                    Assert.Equal("", declined.StatusMain.LinkLabel.Text)
                End Sub)
     End Sub
