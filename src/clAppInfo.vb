@@ -17,7 +17,7 @@ Public Class clAppInfo
             licence = My.Settings.DigLicense.ToString
 
             ' The service's reply is taken directly as an enumAppInfoVersion value.
-            ret = CType(objService.SQLDigger_ClIsPervVersion(TypeVersion, Application.ProductVersion.ToString, "3", licence, CheckOnly), GenProcs.enumAppInfoVersion)
+            ret = CType(objService.SQLDigger_ClIsPervVersion(TypeVersion, Application.ProductVersion, "3", licence, CheckOnly), GenProcs.enumAppInfoVersion)
             objService.Close()
         Catch ex As Exception
             ret = GenProcs.enumAppInfoVersion.ERROR_WHILE_REQUESTING

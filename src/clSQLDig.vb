@@ -346,10 +346,9 @@ Public Class clSQLDig
             'Enumerate VIEWS
             If DigForView Then
 
-                oViewItem = New Smo.View
                 ' Makes SMO load IsSystemObject together with the collection instead of fetching
                 ' it object by object in the loop.
-                _SVR.SetDefaultInitFields(oViewItem.GetType(), "IsSystemObject") 'is fast, but not necessary
+                _SVR.SetDefaultInitFields(GetType(Smo.View), "IsSystemObject") 'is fast, but not necessary
 
                 ' cntObject is not reset before this loop, so it relies on starting at 0. Each
                 ' later section resets it, because a ProgressBar.Value above the new Maximum
@@ -414,8 +413,7 @@ Public Class clSQLDig
 
             If _DigSP Then
 
-                oSPItem = New Smo.StoredProcedure
-                _SVR.SetDefaultInitFields(oSPItem.GetType(), "IsSystemObject")
+                _SVR.SetDefaultInitFields(GetType(StoredProcedure), "IsSystemObject")
 
                 _ProgBar.Maximum = oDB.StoredProcedures.Count
                 cntObject = 0
@@ -472,8 +470,7 @@ Public Class clSQLDig
             '-------------------------------
             If _DigUDF Then
 
-                oUDFItem = New Smo.UserDefinedFunction
-                _SVR.SetDefaultInitFields(oUDFItem.GetType(), "IsSystemObject")
+                _SVR.SetDefaultInitFields(GetType(UserDefinedFunction), "IsSystemObject")
 
                 _ProgBar.Maximum = oDB.UserDefinedFunctions.Count
                 cntObject = 0
@@ -532,8 +529,7 @@ Public Class clSQLDig
 
                 If _DigTrig Then
 
-                    oTrigItem = New Smo.Trigger
-                    _SVR.SetDefaultInitFields(oTrigItem.GetType(), "IsSystemObject")
+                    _SVR.SetDefaultInitFields(GetType(Smo.Trigger), "IsSystemObject")
 
                     ' The bar counts tables, not triggers, because triggers are reached through
                     ' their table.
@@ -594,8 +590,7 @@ Public Class clSQLDig
             'Dig trough TABLES
             If _DigTBL Then
 
-                oTBLItem = New Smo.Table
-                _SVR.SetDefaultInitFields(oTBLItem.GetType(), "IsSystemObject")
+                _SVR.SetDefaultInitFields(GetType(Table), "IsSystemObject")
 
                 _ProgBar.Maximum = oDB.Tables.Count
                 cntObject = 0
@@ -903,10 +898,10 @@ Public Class clSQLDig
 
                 ' Each checked database gets its own tab and list. _LST, _Page and _DB are
                 ' switched before SearchSQL because SearchSQL reads them.
-                oLSTCLS.AddTabLST(_MainTab, _IMGLST, MainTreeNode.Text.ToString)
+                oLSTCLS.AddTabLST(_MainTab, _IMGLST, MainTreeNode.Text)
                 _LST = oLSTCLS.DigListView
                 _Page = oLSTCLS.DigTabPage
-                _DB = MainTreeNode.Text.ToString
+                _DB = MainTreeNode.Text
                 oLSTCLS.SQLSearch = _DigText
                 'DoSearch
                 SearchSQL()
@@ -959,8 +954,7 @@ Public Class clSQLDig
     Sub ShowSQL()
         'Show SQL
 
-        Dim oDB As Database = New Database
-        Dim sObjectType, SchemaObject As String
+        Dim oDB As Database
 
         Try
 
@@ -973,8 +967,6 @@ Public Class clSQLDig
                 ' ObjDigType number. Changing the order there breaks this.
                 oDB = _SVR.Databases(.SubItems(3).Text)
                 _DigType = CInt(.SubItems(4).Text)
-                sObjectType = .SubItems(2).Text
-                SchemaObject = .SubItems(1).Text
                 _SQLTXT = .SQLText
 
             End With
@@ -1055,7 +1047,7 @@ Public Class clSQLDig
 
     Private Sub HightLightText(ByVal AWord As String)
 
-        Dim CharLoc As Long = 1
+        Dim CharLoc As Integer = 1
         Dim nFont As System.Drawing.Font
 
         ' An empty word would make InStr return the start position every time, and with a step of
@@ -1069,7 +1061,7 @@ Public Class clSQLDig
                 Do
 
                     ' InStr is 1-based and SelectionStart is 0-based, hence the minus one below.
-                    CharLoc = InStr(CInt(CharLoc), .Text, AWord, CompareMethod.Text)
+                    CharLoc = InStr(CharLoc, .Text, AWord, CompareMethod.Text)
 
                     If CharLoc > 0 Then
 

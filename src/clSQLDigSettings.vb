@@ -231,7 +231,7 @@ Public Class clSQLDigSettings
         ' gives "A;B" once the trailing separator is trimmed below.
         For Each node As TreeNode In m_DBTree.Nodes
             If node.Checked = True Then
-                sDBList = sDBList & node.Text.ToString & ";"
+                sDBList = sDBList & node.Text & ";"
             End If
         Next
         If sDBList <> "" Then

@@ -32,7 +32,6 @@ Public Class clSQLDigTabLst
     End Property
 
     Public Sub AddTabLST(ByVal oMainTab As TabControl, ByVal oIMGLST As ImageList, ByVal DBName As String)
-        Dim ColumnHeader As New ColumnHeader()
         omLST = New ListView
         omPage = New TabPage
         ' The page is added to the tab control first and the list is then sized 4 px inside it.

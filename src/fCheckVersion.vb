@@ -40,14 +40,13 @@ Public Class fCheckVersion
         ' match the saved locale.
         Thread.CurrentThread.CurrentUICulture = New CultureInfo(CurrentCultureLocale)
 
-        Dim VersionMessage As String = ""
         Dim oAppInfo As New clAppInfo
         Dim IsOldVer As Integer
         IsOldVer = oAppInfo.IsOldVersion(True)
         oVersionCheckResult.IsOldVersion = IsOldVer
         Select Case IsOldVer
             Case 0
-                oVersionCheckResult.Linktext = LocRM.GetString("VersionCheckOK") & Application.ProductVersion.ToString & ")"
+                oVersionCheckResult.Linktext = LocRM.GetString("VersionCheckOK") & Application.ProductVersion & ")"
             Case -1
                 oVersionCheckResult.LinkURL = oAppInfo.GetDownloadURL()
                 oVersionCheckResult.Linktext = LocRM.GetString("VersionCheckNewVersion")

@@ -21,7 +21,7 @@ Public Class fLanguage
         LoadLanguages()
         ' Selects by the saved display name, not the locale code, matching what BtnClose_Click
         ' stores.
-        LstLanguages.Text = My.Settings.CurrentCulture.ToString
+        LstLanguages.Text = My.Settings.CurrentCulture
 
     End Sub
 

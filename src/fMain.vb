@@ -92,8 +92,8 @@ Public Class fMain
             Me.ChkSP.Checked = .DigSP
             Me.ChkUDF.Checked = .DigUDF
             Me.CHKTrig.Checked = .DigTrig
-            CType(Me.ChkCol, System.Windows.Forms.CheckBox).Checked = .DigTBL
-            CType(Me.ChkJobs, System.Windows.Forms.CheckBox).Checked = .DigJOB
+            Me.ChkCol.Checked = .DigTBL
+            Me.ChkJobs.Checked = .DigJOB
             ChkHideEmptyLists.Checked = .HideEmpty
 
             frmWidth = .FRM_Width
@@ -127,7 +127,7 @@ Public Class fMain
         ' Called after FillDBList, which has handed TreeDBNames to oDigging and loaded the
         ' database names when logon succeeded.
         oSettings.GetSelectedDBs()
-        StatusMain.Panels(0).Text = LocRM.GetString("StatusVersion") & System.Windows.Forms.Application.ProductVersion.ToString
+        StatusMain.Panels(0).Text = LocRM.GetString("StatusVersion") & System.Windows.Forms.Application.ProductVersion
 
         ' May show the internet warning dialog, so it runs before the splash is closed.
         CheckVersion()
@@ -246,8 +246,8 @@ Public Class fMain
 
 
     Private Sub BtnChangeview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnChangeview.Click
-        Dim SQLTab As New TabPage
-        Dim Tabcontrol As New Control
+        Dim SQLTab As TabPage
+        Dim Tabcontrol As Control
         Dim SQLListView As ListView
 
         For Each SQLTab In Me.TabMain.TabPages
@@ -287,8 +287,8 @@ Public Class fMain
             .DigSP = Me.ChkSP.Checked
             .DigUDF = Me.ChkUDF.Checked
             .DigTrig = Me.CHKTrig.Checked
-            .DigTBL = CType(Me.ChkCol, System.Windows.Forms.CheckBox).Checked
-            .DigJOB = CType(Me.ChkJobs, System.Windows.Forms.CheckBox).Checked
+            .DigTBL = Me.ChkCol.Checked
+            .DigJOB = Me.ChkJobs.Checked
             .HideEmpty = Me.ChkHideEmptyLists.Checked
 
             .FRM_Width = Me.Width
@@ -416,7 +416,6 @@ Public Class fMain
                 oDigging.FormatDigText()
             End If
         Catch ex As Exception
-            Dim ErrNumber As Integer = Err.Number
             MessageBox.Show(ex.Message)
         End Try
     End Sub
@@ -628,11 +627,7 @@ Public Class fMain
         End If
         System.Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo(cultureLocale)
 
-        Dim NewVersionLink As String
-        Dim wwwResult As structureVersionChecker
-
-        wwwResult = New structureVersionChecker
-        NewVersionLink = ""
+        Dim wwwResult As New structureVersionChecker
 
         Dim clAPPInfos = New SQLDigger.clAppInfo
         wwwResult.IsOldVersion = clAPPInfos.IsOldVersion(IsCheckOnly)
@@ -640,7 +635,7 @@ Public Class fMain
         ' one can be downloaded, and 2 means no internet. Any other value leaves Linktext empty.
         Select Case wwwResult.IsOldVersion
             Case 0
-                wwwResult.Linktext = LocRM.GetString("VersionCheckOK") & System.Windows.Forms.Application.ProductVersion.ToString & ")"
+                wwwResult.Linktext = LocRM.GetString("VersionCheckOK") & System.Windows.Forms.Application.ProductVersion & ")"
             Case -1
                 wwwResult.LinkURL = clAPPInfos.GetDownloadURL
                 wwwResult.Linktext = LocRM.GetString("VersionCheckNewVersion")
