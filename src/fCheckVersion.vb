@@ -50,7 +50,7 @@ Public Class fCheckVersion
             Case -1
                 oVersionCheckResult.LinkURL = oAppInfo.GetDownloadURL()
                 oVersionCheckResult.Linktext = LocRM.GetString("VersionCheckNewVersion")
-            Case 2
+            Case GenProcs.enumAppInfoVersion.ERROR_WHILE_REQUESTING
                 oVersionCheckResult.Linktext = LocRM.GetString("VersionCheckNoInternet")
         End Select
         'Check if the new version must be downloaded 

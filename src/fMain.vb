@@ -639,7 +639,7 @@ Public Class fMain
             Case -1
                 wwwResult.LinkURL = clAPPInfos.GetDownloadURL
                 wwwResult.Linktext = LocRM.GetString("VersionCheckNewVersion")
-            Case 2
+            Case GenProcs.enumAppInfoVersion.ERROR_WHILE_REQUESTING
                 wwwResult.Linktext = LocRM.GetString("VersionCheckNoInternet")
         End Select
         ' The result goes back through ReportProgress because the status bar may only be touched
