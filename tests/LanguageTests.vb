@@ -1,7 +1,7 @@
 Imports SQLDigger
 
 ''' <summary>
-''' The language of the program (job 14).
+''' The language of the program.
 ''' </summary>
 Public Class LanguageTests
 

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports SQLDigger
 
 ''' <summary>
-''' Printing the SQL text (job 10), with a preview controller in place of the printer.
+''' Printing the SQL text, with a preview controller in place of the printer.
 ''' </summary>
 Public Class PrintTests
 

@@ -3,7 +3,7 @@ Imports SQLDigger
 
 ''' <summary>
 ''' Logon, database selection, search, stop, showing and dragging a hit, list views, font and the
-''' settings kept across runs (jobs 2 to 9 and 15), on the fixture's MariaDB databases.
+''' settings kept across runs, on the fixture's MariaDB databases.
 ''' </summary>
 Public Class SearchTests
 

@@ -1,7 +1,7 @@
 Imports SQLDigger
 
 ''' <summary>
-''' Start, the licence dialog with lite mode, and close (jobs 1, 11 and 16).
+''' Start, the licence dialog with lite mode, and close.
 ''' </summary>
 Public Class StartTests
 

@@ -2,7 +2,7 @@ Imports SQLDigger
 Imports VersionService
 
 ''' <summary>
-''' The version check against the version service stand-in (jobs 12 and 13).
+''' The version check against the version service stand-in.
 ''' </summary>
 Public Class VersionTests
 
